@@ -37,4 +37,14 @@ Namespace My
 End Namespace
 
 Namespace My
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As Global.MetroColorPicker_Demo.My.MySettings
+            Get
+                Return Global.MetroColorPicker_Demo.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
